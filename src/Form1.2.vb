@@ -260,6 +260,7 @@ Partial Public Class Form1
 
                 'データ一行削除
                 ArrCard_Data.RemoveAt(I)
+                Card_Data = Card_Data.Replace(YOBIDASHI, "")
 
                 Exit For
 
@@ -372,7 +373,8 @@ Partial Public Class Form1
             End If
         End If
 
-        Application.Exit()
+        ' The form closes after this handler and My.Application then ends the program. Calling
+        ' Application.Exit here would raise Closing again under Mono, without end.
 
     End Sub
 #End Region

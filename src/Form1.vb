@@ -4,18 +4,18 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Card_Data As String
+    Private Card_Data As String = String.Empty
     Private TCard_Data As String
 
     ''' <summary>
     ''' Index j holds NumericUpDown(j+1), so index 24 is NumericUpDown25, the centre cell. The
     ''' handlers reach all 49 cells only through this array.
     ''' </summary>
-    Private NUD_OBJ() As Object
+    Private NUD_OBJ(48) As Object
     ''' <summary>
     ''' Holds each accepted line unchanged, in file order, matching the order of ComboBox1's items.
     ''' </summary>
-    Private ArrCard_Data As ArrayList
+    Private ArrCard_Data As New ArrayList
 
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
@@ -121,8 +121,9 @@ Partial Public Class Form1
                 End If
 
                 ' Sample_Data holds each accepted card number followed by a comma and a line
-                ' break; a hit stops the load as a repeated card number.
-                Index = Sample_Data.IndexOf(Dt(0) + ",")
+                ' break; a hit after a line break, or at the start, stops the load as a repeated
+                ' card number, so card 2 is not found in the tail of card 12.
+                Index = (Environment.NewLine & Sample_Data).IndexOf(Environment.NewLine & Dt(0) + ",")
                 If Index >= 0 Then       '//////////////////////
                     MessageBox.Show("規定外のデータが含まれています。 ( Row : " & lineNumber + 1 & " - " & Dt(0) & " )" & Environment.NewLine _
                                     & "[ BNG7X7.DB ]ファイルを削除してから起動し、新規にファイルを作り直してください。" & Environment.NewLine _
@@ -351,6 +352,9 @@ ERROR1:
 
         Dim Dt() As String
 
+        ' Removing the selected number from Items (delete, overwrite, new) raises this event
+        ' with no item chosen; there is nothing to show then.
+        If ComboBox1.SelectedIndex < 0 Then Exit Sub
         Try
             For i = 0 To ArrCard_Data.Count - 1
                 Sample_Data = Convert.ToString(ArrCard_Data(i))
