@@ -39,18 +39,16 @@ Public Class Form1Tests
     Public Sub StartRefusesAMalformedRowAndEnds(part As String, replacement As String, caption As String)
         Dim db = Session.Row("1")
         db = db.Remove(db.IndexOf(part), part.Length).Insert(db.IndexOf(part), replacement)
-        Dim s = Session.Run(db, Sub(f) Application.DoEvents())
+        Dim s = Session.Run(db, Sub(f) Assert.True(f.IsDisposed))
         Assert.Equal(caption, s.Captions(0))
-        Assert.True(s.Form.IsDisposed)
     End Sub
 
     <Theory>
     <InlineData("7", "7", 1, "Error - CardNumber(Same)")>
     <InlineData("1", "2", 0, "Error - DATA(SAME)")>
     Public Sub StartRefusesARepeatedCardAndEnds(first As String, second As String, shift As Integer, caption As String)
-        Dim s = Session.Run(Session.Row(first) & vbCrLf & Session.Row(second, shift), Sub(f) Application.DoEvents())
+        Dim s = Session.Run(Session.Row(first) & vbCrLf & Session.Row(second, shift), Sub(f) Assert.True(f.IsDisposed))
         Assert.Equal({caption}, s.Captions)
-        Assert.True(s.Form.IsDisposed)
     End Sub
 
     <Fact>

@@ -60,8 +60,9 @@ Friend Class Session
         End Get
     End Property
 
-    ''' <summary>A card row: 49 distinct two-digit cells, each (k * step + shift) mod 99 + 1,
-    ''' where step 1, 4, 7 or 10 is shift \ 99; the centre is "**".</summary>
+    ''' <summary>A card row: 49 distinct two-digit cells, cell k being (k * step + shift) mod 99
+    ''' + 1 with step 1 + 3 * (shift \ 99), so that each shift below 396 gives its own layout;
+    ''' the centre is "**".</summary>
     Public Shared Function Row(number As String, Optional shift As Integer = 0) As String
         Return number & "," & String.Join(",", Layout(shift).Select(Function(v) If(v = 0, "**", v.ToString("00"))))
     End Function
