@@ -353,23 +353,27 @@ Partial Public Class Form1
             "上書き確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
             Windows.Forms.DialogResult.Yes Then
                 DATA_SAVE()
+            Else
+                TCard_Data = Card_Data
             End If
         End If
 
-        ' Application.Exit closes the form, which raises Closing. After a save the two texts are
-        ' equal there, so no second prompt is needed.
+        ' Application.Exit closes the form, which raises Closing. After a save or a No the two
+        ' texts are equal there, so Closing asks again only when the save failed.
         Application.Exit()
 
     End Sub
 
     '終了時処理
     Private Sub Final_Closing(ByVal Sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
-        ' e.Cancel is never set, so answering No still closes the program without saving.
+        ' Answering No closes the program without saving. A failed save leaves the two texts
+        ' unequal and cancels the close, so the cards stay in the editor.
         If (TCard_Data <> Card_Data) Then
             If MessageBox.Show("データが変更されています。上書き保存しますか？", _
             "上書き確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
             Windows.Forms.DialogResult.Yes Then
                 DATA_SAVE()
+                e.Cancel = (TCard_Data <> Card_Data)
             End If
         End If
 

@@ -174,18 +174,22 @@ Public Class Form1Tests
     End Sub
 
     <Theory>
-    <InlineData(True, DialogResult.Yes)>
-    <InlineData(True, DialogResult.No)>
-    <InlineData(False, DialogResult.Yes)>
-    Public Sub QuittingAfterAChangeAsksWhetherToSave(menu As Boolean, answer As DialogResult)
+    <InlineData(True, DialogResult.Yes, True)>
+    <InlineData(True, DialogResult.No, True)>
+    <InlineData(False, DialogResult.Yes, True)>
+    <InlineData(False, DialogResult.Yes, False)>
+    Public Sub QuittingAfterAChangeAsksWhetherToSave(menu As Boolean, answer As DialogResult, writable As Boolean)
         Dim s = Session.Run(Two, Sub(f)
                                      Session.Enter(f, "5", Session.Layout(20))
                                      f.Button1.PerformClick()
+                                     If Not writable Then File.Delete("BNG7X7.DB") : Directory.CreateDirectory("BNG7X7.DB")
                                      If menu Then f.終了ToolStripMenuItem.PerformClick() Else f.Close()
-                                     Assert.True(f.IsDisposed)
+                                     ' A failed save keeps the editor open with all its cards.
+                                     Assert.Equal(writable, f.IsDisposed)
+                                     If Not writable Then Assert.Equal(3, f.ComboBox1.Items.Count)
                                  End Sub, answer)
         Assert.Equal("上書き確認", s.Captions(0))
-        Assert.Equal(If(answer = DialogResult.Yes, 3, 2), Rows().Length)
+        If writable Then Assert.Equal(If(answer = DialogResult.Yes, 3, 2), Rows().Length)
     End Sub
 
     <Fact>
