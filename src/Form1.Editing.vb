@@ -144,9 +144,9 @@ Partial Public Class Form1
             ' stored rows.
             ComboBox1.Items.Remove(TextBox1.Text)
             ComboBox1.Text = ""
-            ' Only Card_Data changes here. TCard_Data keeps the saved copy, so quitting after a
-            ' delete asks whether to save.
-            Card_Data = Convert.ToString(sb)
+            ' Only Card_Data changes here. Saved_Card_Data keeps the saved copy, so quitting after
+            ' a delete asks whether to save.
+            Card_Data = sb.ToString()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message(), "Error - [ " & CStr(Err.Number) & " ]", _
@@ -331,12 +331,12 @@ Partial Public Class Form1
             ' The path is relative, so the file goes to the current working directory.
             ' Encoding.Default writes in the system ANSI code page.
             File.WriteAllText("BNG7X7.DB", sb.ToString, System.Text.Encoding.Default)
-            ' Reached only when the write succeeds. If it fails, Card_Data and TCard_Data keep
-            ' their values and the quit prompt still appears.
+            ' Reached only when the write succeeds. If it fails, Card_Data and Saved_Card_Data
+            ' keep their values and the quit prompt still appears.
             Card_Data = sb.ToString()
-            ' TCard_Data is the last saved text. Both quit handlers compare it with Card_Data to
-            ' decide whether to ask about saving.
-            TCard_Data = Card_Data
+            ' Saved_Card_Data is the last saved text. Both quit handlers compare it with Card_Data
+            ' to decide whether to ask about saving.
+            Saved_Card_Data = Card_Data
 
         Catch ex As Exception
             MessageBox.Show(ex.Message(), "Error - [ " & CStr(Err.Number) & " ]", _
@@ -348,13 +348,13 @@ Partial Public Class Form1
 #Region "終了処理"
     '終了
     Private Sub 終了ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 終了ToolStripMenuItem.Click
-        If (TCard_Data <> Card_Data) Then
+        If (Saved_Card_Data <> Card_Data) Then
             If MessageBox.Show("データが変更されています。上書き保存しますか？", _
             "上書き確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
             Windows.Forms.DialogResult.Yes Then
                 DATA_SAVE()
             Else
-                TCard_Data = Card_Data
+                Saved_Card_Data = Card_Data
             End If
         End If
 
@@ -368,12 +368,12 @@ Partial Public Class Form1
     Private Sub Final_Closing(ByVal Sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
         ' Answering No closes the program without saving. A failed save leaves the two texts
         ' unequal and cancels the close, so the cards stay in the editor.
-        If (TCard_Data <> Card_Data) Then
+        If (Saved_Card_Data <> Card_Data) Then
             If MessageBox.Show("データが変更されています。上書き保存しますか？", _
             "上書き確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
             Windows.Forms.DialogResult.Yes Then
                 DATA_SAVE()
-                e.Cancel = (TCard_Data <> Card_Data)
+                e.Cancel = (Saved_Card_Data <> Card_Data)
             End If
         End If
 

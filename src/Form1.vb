@@ -5,7 +5,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Card_Data As String = String.Empty
-    Private TCard_Data As String
+    Private Saved_Card_Data As String
 
     ''' <summary>
     ''' Index j holds NumericUpDown(j+1), so index 24 is NumericUpDown25, the centre cell. The
@@ -86,14 +86,13 @@ Partial Public Class Form1
             Dim sr As New System.IO.StreamReader(stream, System.Text.Encoding.Default)
             Dim line As String
             Dim lineNumber As Integer
-            Dim Sample_Data As String = String.Empty
+            Dim Card_Numbers As String = String.Empty
 
             Dim Dt() As String
-            Dim seps() As Char = {CChar(",")}
+            Dim seps() As Char = {","c}
 
-            Dim DMDT As String
-            Dim DMDT_Tmp As String
-            Dim DMDT_Val As String
+            Dim Layout_Text As String
+            Dim Field_Text As String
             Dim Value As Integer
             Dim Index As Integer
             Dim IsFileDelete As Boolean = False
@@ -120,10 +119,10 @@ Partial Public Class Form1
                     Exit Do
                 End If
 
-                ' Sample_Data holds each accepted card number followed by a comma and a line
+                ' Card_Numbers holds each accepted card number followed by a comma and a line
                 ' break; a hit after a line break, or at the start, stops the load as a repeated
                 ' card number, so card 2 is not found in the tail of card 12.
-                Index = (Environment.NewLine & Sample_Data).IndexOf(Environment.NewLine & Dt(0) + ",")
+                Index = (Environment.NewLine & Card_Numbers).IndexOf(Environment.NewLine & Dt(0) + ",")
                 If Index >= 0 Then       '//////////////////////
                     MessageBox.Show("規定外のデータが含まれています。 ( Row : " & lineNumber + 1 & " - " & Dt(0) & " )" & Environment.NewLine _
                                     & "[ BNG7X7.DB ]ファイルを削除してから起動し、新規にファイルを作り直してください。" & Environment.NewLine _
@@ -133,17 +132,17 @@ Partial Public Class Form1
                     IsFileDelete = True
                     Exit Do
                 End If
-                Sample_Data &= Dt(0) & "," & Environment.NewLine
+                Card_Numbers &= Dt(0) & "," & Environment.NewLine
                 '/
-                DMDT = String.Empty
+                Layout_Text = String.Empty
                 ' Counting starts at 1 because field 0 is the card number.
                 For i As Integer = 1 To 49									'\Upper Limitation : 49 Numbers
                                                                             '\データ形式チェック 2020/06/18
-                    DMDT_Tmp = "," & Dt(i)
-                    ' DMDT collects ",xx" for each cell already checked, so a hit means this value
-                    ' repeats earlier in the same card. Example: after "05" and "12", DMDT is
-                    ' ",05,12"; a third cell "12" finds ",12" at index 3.
-                    Index = DMDT.IndexOf(DMDT_Tmp)
+                    Field_Text = "," & Dt(i)
+                    ' Layout_Text collects ",xx" for each cell already checked, so a hit means this
+                    ' value repeats earlier in the same card. Example: after "05" and "12",
+                    ' Layout_Text is ",05,12"; a third cell "12" finds ",12" at index 3.
+                    Index = Layout_Text.IndexOf(Field_Text)
                     If Index >= 0 Then       '//////////////////////
                         MessageBox.Show("規定外のデータが含まれています。( R: " & lineNumber + 1 & " / C: " & i + 1 & " )" & Environment.NewLine _
                                         & "[ BNG7X7.DB ]ファイルを削除してから起動し、新規にファイルを作り直してください。" & Environment.NewLine _
@@ -153,13 +152,12 @@ Partial Public Class Form1
                         IsFileDelete = True
                         Exit Do
                     End If
-                    DMDT_Val = Dt(i)
                     ' Field 25 is the centre of the 7×7 grid (row 4, column 4) and is the only
                     ' cell that may hold "**". Otherwise it follows the same rule as every other
                     ' cell: exactly two characters that parse to 1–99, so single digits are
                     ' written as "05".
                     If i = 25 Then     'データ内容チェック
-                        If DMDT_Val.Length <> 2 Then
+                        If Dt(i).Length <> 2 Then
                             MessageBox.Show("規定外のデータが含まれています。( R: " & lineNumber + 1 & " / C: " & i + 1 & " )" & Environment.NewLine _
                                             & "[ BNG7X7.DB ]ファイルを削除してから起動し、新規にファイルを作り直してください。" & Environment.NewLine _
                                             & "" & Environment.NewLine _
@@ -168,9 +166,9 @@ Partial Public Class Form1
                             IsFileDelete = True
                             Exit Do
                         End If
-                        If DMDT_Val <> "**" Then
+                        If Dt(i) <> "**" Then
                             Try
-                                Value = Int32.Parse(DMDT_Val)
+                                Value = Int32.Parse(Dt(i))
                             Catch ex As Exception
                                 MessageBox.Show(ex.Message & " ( R: " & lineNumber + 1 & " / C: " & i + 1 & " )" & Environment.NewLine _
                                                 & "[ BNG7X7.DB ]ファイルを削除してから起動し、新規にファイルを作り直してください。" & Environment.NewLine _
@@ -191,7 +189,7 @@ Partial Public Class Form1
                             End If
                         End If
                     Else
-                        If DMDT_Val.Length <> 2 Then
+                        If Dt(i).Length <> 2 Then
                             MessageBox.Show("規定外のデータが含まれています。( R: " & lineNumber + 1 & " / C: " & i + 1 & " )" & Environment.NewLine _
                                             & "[ BNG7X7.DB ]ファイルを削除してから起動し、新規にファイルを作り直してください。" & Environment.NewLine _
                                             & "" & Environment.NewLine _
@@ -201,7 +199,7 @@ Partial Public Class Form1
                             Exit Do
                         End If
                         Try
-                            Value = Int32.Parse(DMDT_Val)
+                            Value = Int32.Parse(Dt(i))
                         Catch ex As Exception
                             MessageBox.Show(ex.Message & " ( R: " & lineNumber + 1 & " / C: " & i + 1 & " )" & Environment.NewLine _
                                             & "[ BNG7X7.DB ]ファイルを削除してから起動し、新規にファイルを作り直してください。" & Environment.NewLine _
@@ -221,10 +219,10 @@ Partial Public Class Form1
                             Exit Do
                         End If
                     End If
-                    DMDT &= DMDT_Tmp
+                    Layout_Text &= Field_Text
                 Next
                 '/
-                Index = Card_Data.IndexOf(DMDT)
+                Index = Card_Data.IndexOf(Layout_Text)
                 If Index >= 0 Then       '//////////////////////
                     MessageBox.Show("規定外のデータが含まれています。 ( Row : " & lineNumber + 1 & ")" & Environment.NewLine _
                                     & "[ BNG7X7.DB ]ファイルを削除してから起動し、新規にファイルを作り直してください。" & Environment.NewLine _
@@ -262,9 +260,9 @@ Partial Public Class Form1
                 Application.Exit()
                 Exit Sub
             End If
-            ' TCard_Data is set only when the IsZenkaku check passed; 新規作成 clears both strings
-            ' together.
-            TCard_Data = Card_Data  '\Card_Data takes a MIRROR IMAGE -> TCard_Data -> OK or NG Data!
+            ' Saved_Card_Data is set only when the IsZenkaku check passed; 新規作成 clears both
+            ' strings together.
+            Saved_Card_Data = Card_Data  '\Card_Data takes a MIRROR IMAGE -> Saved_Card_Data -> OK or NG Data!
 
             ' Application.Exit does not return from this method, so the title is still set and
             ' NUD_OBJ is still filled below before the form closes.
@@ -347,8 +345,8 @@ ERROR1:
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         Dim i As Integer = 0
-        Dim Sample_Data As String = String.Empty
-        Dim seps() As Char = {CChar(",")}
+        Dim Row_Data As String = String.Empty
+        Dim seps() As Char = {","c}
 
         Dim Dt() As String
 
@@ -357,14 +355,14 @@ ERROR1:
         If ComboBox1.SelectedIndex < 0 Then Exit Sub
         Try
             For i = 0 To ArrCard_Data.Count - 1
-                Sample_Data = Convert.ToString(ArrCard_Data(i))
-                Dt = Sample_Data.Split(seps)
+                Row_Data = Convert.ToString(ArrCard_Data(i))
+                Dt = Row_Data.Split(seps)
                 If ComboBox1.Text.CompareTo(Dt(0)) = 0 Then
                     Exit For
                 End If
             Next
             ' A VB For loop that runs to completion leaves i equal to Count, so i >= Count means
-            ' no line carried the selected card number. In that case Sample_Data holds the last
+            ' no line carried the selected card number. In that case Row_Data holds the last
             ' line and must not be shown.
             If i >= ArrCard_Data.Count Then
                 MessageBox.Show("カードが存在しません。" & vbCrLf & _
@@ -374,7 +372,7 @@ ERROR1:
                 Exit Sub
             End If
 
-            Dt = Sample_Data.Split(seps)
+            Dt = Row_Data.Split(seps)
             TextBox1.Text = ComboBox1.Text
             For j As Integer = 0 To 48
                 ' The centre "**" is shown as 0, so NumericUpDown25 must accept 0; Clear_HYOUJI
@@ -393,7 +391,7 @@ ERROR1:
                                         & "" & Environment.NewLine _
                                         & "終了します。" _
                                         , "Error - Int")
-                        TCard_Data = Card_Data
+                        Saved_Card_Data = Card_Data
                         ' Application.Exit does not stop this loop, so the remaining cells are
                         ' still written to the controls.
                         Application.Exit()
@@ -438,7 +436,7 @@ ERROR1:
             ComboBox1.Text = ""
             ArrCard_Data.Clear()
             Card_Data = ""
-            TCard_Data = ""
+            Saved_Card_Data = ""
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error - [ " & Err.Number & " ]", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
