@@ -25,12 +25,9 @@ Partial Public Class Form1
         End If
 
 
-        YOBIDASHI = String.Empty
-
 
         Dim delimiterChars() As Char = {","c}
         Dim str() As String
-        I = 0
 
         For I = 0 To (ArrCard_Data.Count - 1)
             ' Only the first field, the card number, is compared here. The layout is checked
@@ -48,9 +45,6 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-
-        TEXT_SUB = String.Empty
-        TEXT_KAKUNIN = String.Empty
 
         ' A 0 in the 25th field is stored as "**", so it is written the same way here for the
         ' search to match.
@@ -89,7 +83,6 @@ Partial Public Class Form1
                    "," & Format$(NumericUpDown49.Value, "00")
 
 
-        J = 0
         ' This only proves the layout exists in some row. That row may belong to another card
         ' number, which the Contains check below decides.
         J = Card_Data.IndexOf(TEXT_SUB, 0)
@@ -100,8 +93,6 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-
-        EX_Done = True
 
         'リスト内にカード番号が存在するかチェック
         EX_Done = ArrCard_Data.Contains(CARD_NUM & TEXT_SUB)
@@ -117,7 +108,6 @@ Partial Public Class Form1
 
         I = 0
         Dim CARD_COUNT As Integer = 0
-        YOBIDASHI = ""
 
         Try
 
@@ -149,7 +139,7 @@ Partial Public Class Form1
             Card_Data = sb.ToString()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message(), "Error - [ " & CStr(Err.Number) & " ]", _
+            MessageBox.Show(ex.Message(), "Error - [ " & Err.Number & " ]", _
                          MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -194,11 +184,6 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        TEXTALL = String.Empty
-
-        TEXTSUB = String.Empty
-        I = 0
-
         TEXTSUB = "," & Format$(NUD_OBJ(0).Value, "00")
 
         For I = 1 To 48
@@ -230,8 +215,6 @@ Partial Public Class Form1
             Exit Sub
 
         End If
-
-        YOBIDASHI = String.Empty
 
         'カード番号が同じフリーカードが存在する場合
         'データ削除後、上書きする
@@ -339,7 +322,7 @@ Partial Public Class Form1
             Saved_Card_Data = Card_Data
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message(), "Error - [ " & CStr(Err.Number) & " ]", _
+            MessageBox.Show(ex.Message(), "Error - [ " & Err.Number & " ]", _
                          MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -398,7 +381,7 @@ Partial Public Class Form1
             myPlayer.Dispose()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message(), "Error - ???[ " & CStr(Err.Number) & " ]", _
+            MessageBox.Show(ex.Message(), "Error - ???[ " & Err.Number & " ]", _
                          MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
